@@ -33,8 +33,8 @@ Module Program
             report = "Opening " & found(0) & ": everything"
         End If
         Console.WriteLine(report)
-        ' The log goes into the current folder: the program's own folder is not reliable here.
-        File.AppendAllText(Path.Combine(Directory.GetCurrentDirectory(), "umodel.log"), report & Environment.NewLine)
+        ' A plain name puts the log in the current folder: the program's own folder is not reliable here.
+        File.AppendAllText("umodel.log", report & Environment.NewLine)
         Return If(found.Length = 0, 1, 0)
     End Function
 
