@@ -12,13 +12,14 @@ Public Class Main
     Dim Pref As String = My.Computer.FileSystem.CurrentDirectory & "\my.pref"
 
     Private Sub Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        ' Each file is written only when missing; a failed write is ignored and tried again on the
-        ' next start.
+        ' Each file is written only when missing; a failed write is tried again on the next start,
+        ' and is shown for UModel.exe, without which View Model stays off.
         If Not My.Computer.FileSystem.FileExists(Umodel) = True Then
             ' Ecriture de UModel.exe
             Try
                 My.Computer.FileSystem.WriteAllBytes(Umodel, My.Resources.umodel, False)
             Catch ex As Exception
+                MsgBox(ex.Message)
             End Try
         End If
         If Not My.Computer.FileSystem.FileExists(MsVCr71) = True Then
@@ -38,6 +39,7 @@ Public Class Main
         If My.Computer.FileSystem.FileExists(Pref) = True Then
             ' The pref file holds only the game folder path as raw text.
             Path = My.Computer.FileSystem.ReadAllText(Pref)
+            FolderBrowserDialog.SelectedPath = Path
             ComboFill()
         End If
     End Sub
@@ -71,7 +73,7 @@ Public Class Main
 
     Private Sub ComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ComboBox.SelectedIndexChanged
         ProgressBar.Value = 45
-        Lancer.Enabled = True
+        Lancer.Enabled = My.Computer.FileSystem.FileExists(Umodel)
         MeshesButton.Enabled = True
     End Sub
 

@@ -47,6 +47,23 @@ Public Class MainTests
         Return form.ComboBox.Items.Cast(Of String)().OrderBy(Function(item) item).ToArray()
     End Function
 
+    Private Answered As Boolean
+
+    ''' <summary>Answers each dialog that opens over the main windows, until disposed.</summary>
+    Private Function AnswerDialogs(ByVal result As DialogResult) As Timer
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    For Each open As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                        If Not Forms.Contains(open) Then
+                                            open.DialogResult = result
+                                            Answered = True
+                                        End If
+                                    Next
+                                End Sub
+        answer.Start()
+        Return answer
+    End Function
+
     <Fact>
     Public Sub LoadWritesMissingFilesFromResourcesAndKeepsExistingOnes()
         File.WriteAllText(Path.Combine(Folder, "SDL.dll"), "already here")
@@ -54,6 +71,18 @@ Public Class MainTests
         Assert.Equal(Global.UmodelGUI.My.Resources.umodel, File.ReadAllBytes(Path.Combine(Folder, "umodel.exe")))
         Assert.Equal(Global.UmodelGUI.My.Resources.msvcr71, File.ReadAllBytes(Path.Combine(Windows, "msvcr71.dll")))
         Assert.Equal("already here", File.ReadAllText(Path.Combine(Folder, "SDL.dll")))
+    End Sub
+
+    <Fact>
+    Public Sub UmodelThatCannotBeWrittenIsShownAndKeepsViewModelOff()
+        ' A folder of that name makes the write fail.
+        Directory.CreateDirectory(Path.Combine(Folder, "umodel.exe"))
+        Using answer As Timer = AnswerDialogs(DialogResult.OK)
+            Dim form As Main = ShowMain(Game)
+            form.ComboBox.SelectedIndex = 0
+            Assert.False(form.Lancer.Enabled)
+        End Using
+        Assert.True(Answered)
     End Sub
 
     <Fact>
@@ -65,21 +94,21 @@ Public Class MainTests
     End Sub
 
     <Fact>
-    Public Sub CheminSavesTheAnsweredFolderAndFillsList()
+    Public Sub CheminSavesTheAnsweredFolderAndCancelKeepsIt()
         Dim form As Main = ShowMain()
         form.FolderBrowserDialog.SelectedPath = Game
-        ' Answers the folder dialog with OK once it is open.
-        Dim answer As New Timer With {.Interval = 200}
-        AddHandler answer.Tick, Sub()
-                                    For Each open As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                        If open IsNot form Then open.DialogResult = DialogResult.OK
-                                    Next
-                                End Sub
-        answer.Start()
-        form.Chemin.PerformClick()
-        answer.Dispose()
+        Using answer As Timer = AnswerDialogs(DialogResult.OK)
+            form.Chemin.PerformClick()
+        End Using
         Assert.Equal(Game, File.ReadAllText(Path.Combine(Folder, "my.pref")))
         Assert.Equal({" Hero", " Weapons"}, Items(form))
+        ' After a restart, cancelling the dialog keeps the remembered folder.
+        Dim restarted As Main = ShowMain()
+        Using answer As Timer = AnswerDialogs(DialogResult.Cancel)
+            restarted.Chemin.PerformClick()
+        End Using
+        Assert.Equal(Game, File.ReadAllText(Path.Combine(Folder, "my.pref")))
+        Assert.Equal({" Hero", " Weapons"}, Items(restarted))
     End Sub
 
     <Fact>
